@@ -191,6 +191,53 @@ Public Class Form1
         DataGridView1.DataSource = dt
     End Sub
 
+    ''' <summary>
+    ''' Reads the text file line by line and splits each line on the separator. An empty
+    ''' separator leaves every line whole.
+    ''' </summary>
+    Private Function TworzTabele(ByVal sciezka As String, ByVal separator As String) As DataTable
+        Dim wiersze As New List(Of List(Of String))
+        For Each linia As String In System.IO.File.ReadAllLines(sciezka)
+            If separator = "" Then
+                wiersze.Add(New List(Of String)(New String() {linia}))
+            Else
+                wiersze.Add(New List(Of String)(linia.Split(New String() {separator}, StringSplitOptions.None)))
+            End If
+        Next
+        Return TworzTabele2(wiersze)
+    End Function
+
+    ''' <summary>
+    ''' Builds the table from rows of text. Columns are named Kolumna1, Kolumna2, ... by position,
+    ''' and cells stay text. Rows are only added, never accepted, so a deleted row leaves the table
+    ''' at once. Each column gets a formula box in Panel1 and a grouping box in Panel2.
+    ''' </summary>
+    Private Function TworzTabele2(ByVal wiersze As List(Of List(Of String))) As DataTable
+        Dim dt As New DataTable
+        For Each wiersz As List(Of String) In wiersze
+            Do While dt.Columns.Count < wiersz.Count
+                dt.Columns.Add("Kolumna" & (dt.Columns.Count + 1).ToString, GetType(String))
+            Loop
+            dt.Rows.Add(wiersz.ToArray)
+        Next
+        For i As Integer = 0 To dt.Columns.Count - 1
+            Dim check As New CheckBox
+            check.Text = dt.Columns(i).ColumnName
+            check.Location = New Point(5, 5 + i * 25)
+            AddHandler check.CheckedChanged, AddressOf clickcheck2
+            Panel1.Controls.Add(check)
+            listaCheck2.Add(check)
+
+            Dim check2 As New CheckBox
+            check2.Text = dt.Columns(i).ColumnName
+            check2.Location = New Point(5, 5 + i * 25)
+            AddHandler check2.CheckedChanged, AddressOf clickcheck
+            Panel2.Controls.Add(check2)
+            listaCheck.Add(check2)
+        Next
+        Return dt
+    End Function
+
     Private Sub clickcheck(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Checking a grouping column disables the other grouping boxes, so at most one is checked.
         ' It also clears and disables the same-named formula box so a column cannot be in both
@@ -440,7 +487,7 @@ Public Class Form1
                         End If
                     Next
                     ' Operators are reduced by kind, not by position: every "/" first, then every
-                    ' "*", then every "+", then every "-", each kind left to right. For 2*6/3 the
+                    ' "*", then every "-", then every "+", each kind left to right. For 2*6/3 the
                     ' 6/3 is reduced to 2 first, then 2*2 gives 4.
                     If listawdzialan.Contains("/") Then
                         Do While True
@@ -487,25 +534,6 @@ Public Class Form1
                             listaliczb.RemoveAt(pom + 1)
                         Loop
                     End If
-                    If listawdzialan.Contains("+") Then
-                        Do While True
-                            Dim tymcz As Double = 0
-                            Dim pom As Integer = 0
-                            For k As Integer = 0 To listawdzialan.Count - 1
-                                If listawdzialan(k) = "+" Then
-                                    tymcz = listaliczb(k) + (listaliczb(k + 1))
-                                    pom = k
-                                    Exit For
-                                End If
-                            Next
-                            If listawdzialan.Contains("+") = False Then
-                                Exit Do
-                            End If
-                            listawdzialan.RemoveAt(pom)
-                            listaliczb(pom) = tymcz
-                            listaliczb.RemoveAt(pom + 1)
-                        Loop
-                    End If
                     If listawdzialan.Contains("-") Then
                         Do While True
                             Dim tymcz As Double = 0
@@ -518,6 +546,25 @@ Public Class Form1
                                 End If
                             Next
                             If listawdzialan.Contains("-") = False Then
+                                Exit Do
+                            End If
+                            listawdzialan.RemoveAt(pom)
+                            listaliczb(pom) = tymcz
+                            listaliczb.RemoveAt(pom + 1)
+                        Loop
+                    End If
+                    If listawdzialan.Contains("+") Then
+                        Do While True
+                            Dim tymcz As Double = 0
+                            Dim pom As Integer = 0
+                            For k As Integer = 0 To listawdzialan.Count - 1
+                                If listawdzialan(k) = "+" Then
+                                    tymcz = listaliczb(k) + (listaliczb(k + 1))
+                                    pom = k
+                                    Exit For
+                                End If
+                            Next
+                            If listawdzialan.Contains("+") = False Then
                                 Exit Do
                             End If
                             listawdzialan.RemoveAt(pom)
@@ -571,25 +618,6 @@ Public Class Form1
                             wart_odciete.RemoveAt(pom + 1)
                         Loop
                     End If
-                    If ogrOperacyjny2.Contains("+") Then
-                        Do While True
-                            Dim tymcz As Double = 0
-                            Dim pom As Integer = 0
-                            For k As Integer = 0 To ogrOperacyjny2.Count - 1
-                                If ogrOperacyjny2(k) = "+" Then
-                                    tymcz = wart_odciete(k) + (wart_odciete(k + 1))
-                                    pom = k
-                                    Exit For
-                                End If
-                            Next
-                            If ogrOperacyjny2.Contains("+") = False Then
-                                Exit Do
-                            End If
-                            ogrOperacyjny2.RemoveAt(pom)
-                            wart_odciete(pom) = tymcz
-                            wart_odciete.RemoveAt(pom + 1)
-                        Loop
-                    End If
                     If ogrOperacyjny2.Contains("-") Then
                         Do While True
                             Dim tymcz As Double = 0
@@ -602,6 +630,25 @@ Public Class Form1
                                 End If
                             Next
                             If ogrOperacyjny2.Contains("-") = False Then
+                                Exit Do
+                            End If
+                            ogrOperacyjny2.RemoveAt(pom)
+                            wart_odciete(pom) = tymcz
+                            wart_odciete.RemoveAt(pom + 1)
+                        Loop
+                    End If
+                    If ogrOperacyjny2.Contains("+") Then
+                        Do While True
+                            Dim tymcz As Double = 0
+                            Dim pom As Integer = 0
+                            For k As Integer = 0 To ogrOperacyjny2.Count - 1
+                                If ogrOperacyjny2(k) = "+" Then
+                                    tymcz = wart_odciete(k) + (wart_odciete(k + 1))
+                                    pom = k
+                                    Exit For
+                                End If
+                            Next
+                            If ogrOperacyjny2.Contains("+") = False Then
                                 Exit Do
                             End If
                             ogrOperacyjny2.RemoveAt(pom)
@@ -871,25 +918,6 @@ Public Class Form1
                         listaliczb.RemoveAt(pom + 1)
                     Loop
                 End If
-                If listawdzialan.Contains("+") Then
-                    Do While True
-                        Dim tymcz As Double = 0
-                        Dim pom As Integer = 0
-                        For k As Integer = 0 To listawdzialan.Count - 1
-                            If listawdzialan(k) = "+" Then
-                                tymcz = listaliczb(k) + (listaliczb(k + 1))
-                                pom = k
-                                Exit For
-                            End If
-                        Next
-                        If listawdzialan.Contains("+") = False Then
-                            Exit Do
-                        End If
-                        listawdzialan.RemoveAt(pom)
-                        listaliczb(pom) = tymcz
-                        listaliczb.RemoveAt(pom + 1)
-                    Loop
-                End If
                 If listawdzialan.Contains("-") Then
                     Do While True
                         Dim tymcz As Double = 0
@@ -902,6 +930,25 @@ Public Class Form1
                             End If
                         Next
                         If listawdzialan.Contains("-") = False Then
+                            Exit Do
+                        End If
+                        listawdzialan.RemoveAt(pom)
+                        listaliczb(pom) = tymcz
+                        listaliczb.RemoveAt(pom + 1)
+                    Loop
+                End If
+                If listawdzialan.Contains("+") Then
+                    Do While True
+                        Dim tymcz As Double = 0
+                        Dim pom As Integer = 0
+                        For k As Integer = 0 To listawdzialan.Count - 1
+                            If listawdzialan(k) = "+" Then
+                                tymcz = listaliczb(k) + (listaliczb(k + 1))
+                                pom = k
+                                Exit For
+                            End If
+                        Next
+                        If listawdzialan.Contains("+") = False Then
                             Exit Do
                         End If
                         listawdzialan.RemoveAt(pom)
@@ -953,25 +1000,6 @@ Public Class Form1
                         wart_odciete.RemoveAt(pom + 1)
                     Loop
                 End If
-                If ogrOperacyjny2.Contains("+") Then
-                    Do While True
-                        Dim tymcz As Double = 0
-                        Dim pom As Integer = 0
-                        For k As Integer = 0 To ogrOperacyjny2.Count - 1
-                            If ogrOperacyjny2(k) = "+" Then
-                                tymcz = wart_odciete(k) + (wart_odciete(k + 1))
-                                pom = k
-                                Exit For
-                            End If
-                        Next
-                        If ogrOperacyjny2.Contains("+") = False Then
-                            Exit Do
-                        End If
-                        ogrOperacyjny2.RemoveAt(pom)
-                        wart_odciete(pom) = tymcz
-                        wart_odciete.RemoveAt(pom + 1)
-                    Loop
-                End If
                 If ogrOperacyjny2.Contains("-") Then
                     Do While True
                         Dim tymcz As Double = 0
@@ -984,6 +1012,25 @@ Public Class Form1
                             End If
                         Next
                         If ogrOperacyjny2.Contains("-") = False Then
+                            Exit Do
+                        End If
+                        ogrOperacyjny2.RemoveAt(pom)
+                        wart_odciete(pom) = tymcz
+                        wart_odciete.RemoveAt(pom + 1)
+                    Loop
+                End If
+                If ogrOperacyjny2.Contains("+") Then
+                    Do While True
+                        Dim tymcz As Double = 0
+                        Dim pom As Integer = 0
+                        For k As Integer = 0 To ogrOperacyjny2.Count - 1
+                            If ogrOperacyjny2(k) = "+" Then
+                                tymcz = wart_odciete(k) + (wart_odciete(k + 1))
+                                pom = k
+                                Exit For
+                            End If
+                        Next
+                        If ogrOperacyjny2.Contains("+") = False Then
                             Exit Do
                         End If
                         ogrOperacyjny2.RemoveAt(pom)

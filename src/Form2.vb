@@ -266,44 +266,44 @@ Public Class Form2
 
 
         ' Each band loop samples the normal density over its own range of standard deviations. The
-        ' step is (mean + 3σ)/100, so it depends on the mean's size as well as σ. For example,
+        ' step is |mean + 3σ|/100, so it depends on the mean's size as well as σ. For example,
         ' mean 10 and σ 2 give a step of 0.16, and the full ±3σ range of 12 then holds about 76
         ' points.
-        For x As Double = srednia - 1 * odchsta To srednia - 0 * odchsta Step ((srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 1 * odchsta To srednia - 0 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(2).Points.AddXY(x, wynik / stala)
         Next
-        For x As Double = srednia + 0 * odchsta To srednia + 1 * odchsta Step ((srednia + 3 * odchsta) / 100)
+        For x As Double = srednia + 0 * odchsta To srednia + 1 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(5).Points.AddXY(x, wynik / stala)
         Next
 
 
-        For x As Double = srednia - 3 * odchsta To srednia - 2 * odchsta Step ((srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 3 * odchsta To srednia - 2 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(3).Points.AddXY(x, wynik / stala)
         Next
-        For x As Double = srednia - 2 * odchsta To srednia - 1 * odchsta Step ((srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 2 * odchsta To srednia - 1 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(4).Points.AddXY(x, wynik / stala)
         Next
-        For x As Double = srednia - 1 * odchsta To srednia + 2 * odchsta Step ((srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 1 * odchsta To srednia + 2 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(1).Points.AddXY(x, wynik / stala)
         Next
-        For x As Double = srednia - 2 * odchsta To srednia + 3 * odchsta Step ((srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 2 * odchsta To srednia + 3 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(0).Points.AddXY(x, wynik / stala)
         Next
         ' Only this full ±3σ pass fills DICT3, so DICT3's size decides how many slider positions
         ' exist.
-        For x As Double = srednia - 3 * odchsta To srednia + 3 * odchsta Step ((srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 3 * odchsta To srednia + 3 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(7).Points.AddXY(x, wynik / stala)
