@@ -3,8 +3,6 @@
 ' here has this API for net48. It holds only the members that Form1 and Form2 use, keeps what the
 ' code puts in, and paints each series' points joined by a plain line in its colour: no legend,
 ' labels or chart types.
-Imports System.Collections.ObjectModel
-
 Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Enum SeriesChartType
@@ -77,17 +75,21 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim xMax As Double = Double.MinValue
             Dim yMin As Double = Double.MaxValue
             Dim yMax As Double = Double.MinValue
+            Dim wartosci As New List(Of List(Of Double()))
             For Each seria As Series In Series
+                Dim punkty As New List(Of Double())
                 For i As Integer = 0 To seria.Points.Count - 1
                     Dim x As Double = WartoscX(seria.Points(i), i)
                     Dim y As Double = seria.Points(i).YValues(0)
                     If Skonczona(x) AndAlso Skonczona(y) Then
+                        punkty.Add(New Double() {x, y})
                         xMin = Math.Min(xMin, x)
                         xMax = Math.Max(xMax, x)
                         yMin = Math.Min(yMin, y)
                         yMax = Math.Max(yMax, y)
                     End If
                 Next
+                wartosci.Add(punkty)
             Next
             If ChartAreas.Count > 0 Then
                 If Skonczona(ChartAreas(0).AxisY.Minimum) Then yMin = ChartAreas(0).AxisY.Minimum
@@ -95,17 +97,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End If
             If xMax <= xMin Then xMax = xMin + 1
             If yMax <= yMin Then yMax = yMin + 1
-            For Each seria As Series In Series
-                Dim punkty As New List(Of PointF)
-                For i As Integer = 0 To seria.Points.Count - 1
-                    Dim x As Double = WartoscX(seria.Points(i), i)
-                    Dim y As Double = seria.Points(i).YValues(0)
-                    If Skonczona(x) AndAlso Skonczona(y) Then
-                        punkty.Add(New PointF(CSng((x - xMin) / (xMax - xMin) * (Width - 1)), CSng((yMax - y) / (yMax - yMin) * (Height - 1))))
-                    End If
-                Next
-                If punkty.Count > 1 Then
-                    Using pioro As New Pen(seria.Color, seria.BorderWidth)
+            For s As Integer = 0 To Series.Count - 1
+                If wartosci(s).Count > 1 Then
+                    Dim punkty As New List(Of PointF)
+                    For Each p As Double() In wartosci(s)
+                        punkty.Add(New PointF(CSng((p(0) - xMin) / (xMax - xMin) * (Width - 1)), CSng((yMax - p(1)) / (yMax - yMin) * (Height - 1))))
+                    Next
+                    Using pioro As New Pen(Series(s).Color, Series(s).BorderWidth)
                         e.Graphics.DrawLines(pioro, punkty.ToArray)
                     End Using
                 End If
