@@ -309,10 +309,11 @@ Public Class Form2
             Chart1.Series(7).Points.AddXY(x, wynik / stala)
             DICT3.Add(Tuple.Create(x, wynik / stala))
         Next
-        ' TrackBar1.Value must already index a DICT3 entry here. Maximum is set to the last index
-        ' only afterwards, so later scrolls stay inside the new list.
-        Dim zmienna As Double = DICT3(TrackBar1.Value).Item1
+        ' Maximum is set to the last index first, so the slider stays inside the new list. Mono's
+        ' TrackBar keeps a Value above the new Maximum, so that Value is brought down to it.
         TrackBar1.Maximum = DICT3.Count - 1
+        If TrackBar1.Value > TrackBar1.Maximum Then TrackBar1.Value = TrackBar1.Maximum
+        Dim zmienna As Double = DICT3(TrackBar1.Value).Item1
         Chart1.Series(8).Points.AddXY(zmienna, DICT3(TrackBar1.Value).Item2)
         Label1.Text = zmienna.ToString
         Dim interval As Double = 1 / (Math.Sqrt(2 * Math.PI))

@@ -30,4 +30,20 @@ Public Class Form2Testy
         Assert.Equal(-2.0, CDbl(szczegoly.DataGridView2.Rows(0).Cells(1).Value), 10)
         Assert.True(szczegoly.Chart1.Series(7).Points.Count > 50)
     End Sub
+
+    <Fact>
+    Public Sub Szczegoly_SuwakNaKoncuPoZmianieMniejszejGestosci()
+        Start("Kolumna2", {"10:00:00;1", "10:10:00;2", "10:20:00;3", "11:00:00;5"})
+        Dim szczegoly As Form2 = OtworzSzczegoly(0)
+        szczegoly.TrackBar1.Value = szczegoly.TrackBar1.Maximum
+        Wywolaj(szczegoly.TrackBar1, "OnScroll", EventArgs.Empty)
+        szczegoly.DataGridView1.Rows(0).Cells(2).Value = "5"
+        szczegoly.Button1.PerformClick()
+        Assert.Equal(10.0 / 3, CDbl(szczegoly.DataGridView2.Rows(0).Cells(1).Value), 10)
+        Dim ostatni As Integer = szczegoly.Chart1.Series(7).Points.Count - 1
+        Assert.Equal(ostatni, szczegoly.TrackBar1.Value)
+        Assert.Equal(szczegoly.Chart1.Series(7).Points(ostatni).YValues(0), szczegoly.Chart1.Series(8).Points(0).YValues(0))
+        ' The last point lies within one step (|mean + 3σ|/100) below mean + 3σ = 7,075.
+        Assert.InRange(CDbl(szczegoly.Label1.Text), 7.0, 7.075)
+    End Sub
 End Class
