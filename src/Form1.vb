@@ -39,6 +39,12 @@ Public Class Form1
     ''' First-row sample of the grouping column, used for the slice preview.
     ''' </summary>
     Dim tekstPodzielny As String = ""
+    ''' <summary>
+    ''' Start and length of the slice that the last Start grouped by; the details window re-slices
+    ''' DICT2 with them.
+    ''' </summary>
+    Dim poczatekWycinka As Integer
+    Dim dlugoscWycinka As Integer
     Dim ran As New Random
     Private Sub DaneToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DaneToolStripMenuItem.Click
         TextBox2.Text = ""
@@ -46,7 +52,7 @@ Public Class Form1
         OpenFileDialog1.Filter = "csv, txt files|*.csv;*.txt|All files (*.*)|*.*"
         OpenFileDialog1.Title = "Wybierz źródło danych."
         OpenFileDialog1.FileName = ""
-        ' Any exception while loading is swallowed with no message. On a reload, the old table and
+        ' Any exception while loading is shown in a message. On a reload, the old table and
         ' selections are already gone by then.
         Try
             With OpenFileDialog1
@@ -58,7 +64,7 @@ Public Class Form1
                     ' is always the current file.
                     If kontroler = False Then
 
-                        Dim dt As DataTable = TworzTabele(FileName, TextBox1.Text)
+                        Dim dt As DataTable = TworzTabele(FileName, If(TextBox1.Text.ToUpper = "VBTAB", vbTab, TextBox1.Text))
 
                         ds.Tables.Add(dt)
                         DataGridView1.DataSource = dt
@@ -97,8 +103,8 @@ Public Class Form1
                     End If
                 End If
             End With
-        Catch
-
+        Catch ex As Exception
+            MsgBox("Nie udało się wczytać danych." & vbCrLf & ex.Message)
         End Try
     End Sub
 
@@ -373,6 +379,8 @@ Public Class Form1
             Next
             ' skala is the slice length used for the group keys.
             skala = DoubleTrackBar1.ValueRight - DoubleTrackBar1.ValueLeft
+            poczatekWycinka = DoubleTrackBar1.ValueLeft
+            dlugoscWycinka = skala
             Dim ciagWzoru As String = TextBox2.Text.Trim.Replace(" ", "")
             ' Parentheses only cut the formula into fragments; depth is not tracked. After spaces
             ' are removed, "(Kolumna1-Kolumna2)/Kolumna3" splits into "Kolumna1-Kolumna2" and
@@ -393,10 +401,9 @@ Public Class Form1
                         If ciagOgraniczyciela.Contains(podzielCiag(x).Trim.Substring(0, 1)) Or ciagOgraniczyciela.Contains(podzielCiag(x).Trim.Substring(podzielCiag(x).Length - 1)) Then
                             If ciagOgraniczyciela.Contains(podzielCiag(x).Trim.Substring(0, 1)) And ciagOgraniczyciela.Contains(podzielCiag(x).Trim.Substring(podzielCiag(x).Length - 1)) = False Then
                                 ' A leading minus is not kept as a join. The group is flagged as
-                                ' negated, and a "+" join is added only when the fragment contains
-                                ' "KOL".
+                                ' negated, and a "+" join is added only when a group comes before it.
                                 If podzielCiag(x).Trim.Substring(0, 1) = "-" Then
-                                    If podzielCiag(x).ToUpper.Contains("KOL") Then
+                                    If listaKolumn.Count > 0 Then
                                         ogrOperacyjny.Add("+")
                                     End If
                                     listaKolumn.Add(podzielCiag(x).Trim.Substring(1, podzielCiag(x).Length - 1))
@@ -413,7 +420,9 @@ Public Class Form1
                             Else
                                 If podzielCiag(x).Trim.Substring(0, 1) = "-" Then
                                     listaKolumnZaprzeczen.Add(True)
-                                    ogrOperacyjny.Add("+")
+                                    If listaKolumn.Count > 0 Then
+                                        ogrOperacyjny.Add("+")
+                                    End If
                                     listaKolumn.Add(podzielCiag(x).Trim.Substring(1, podzielCiag(x).Length - 2))
                                     ogrOperacyjny.Add(podzielCiag(x).Trim.Substring(podzielCiag(x).Length - 1))
                                 Else
@@ -686,12 +695,10 @@ Public Class Form1
                 Dim suma As Double = 0
                 Dim ile_dodatnich As Integer = 0
                 Dim ile_ujemnych As Integer = 0
-                Dim nbital As Double = 0
-                Dim nbitaldol As Double = 0
+                Dim nbital As Double = liniaDICT.Value(0)
+                Dim nbitaldol As Double = liniaDICT.Value(0)
                 For l As Integer = 0 To liniaDICT.Value.Count - 1
                     suma += liniaDICT.Value(l)
-                    ' Both extremes start at zero, so the highest shown is never below 0 and the
-                    ' lowest never above 0.
                     If liniaDICT.Value(l) > nbital Then
                         nbital = liniaDICT.Value(l)
                     End If
@@ -803,7 +810,7 @@ Public Class Form1
                         If ciagOgraniczyciela.Contains(podzielCiag(x).Trim.Substring(0, 1)) Or ciagOgraniczyciela.Contains(podzielCiag(x).Trim.Substring(podzielCiag(x).Length - 1)) Then
                             If ciagOgraniczyciela.Contains(podzielCiag(x).Trim.Substring(0, 1)) And ciagOgraniczyciela.Contains(podzielCiag(x).Trim.Substring(podzielCiag(x).Length - 1)) = False Then
                                 If podzielCiag(x).Trim.Substring(0, 1) = "-" Then
-                                    If podzielCiag(x).ToUpper.Contains("KOL") Then
+                                    If listaKolumn.Count > 0 Then
                                         ogrOperacyjny.Add("+")
                                     End If
                                     listaKolumn.Add(podzielCiag(x).Trim.Substring(1, podzielCiag(x).Length - 1))
@@ -820,7 +827,9 @@ Public Class Form1
                             Else
                                 If podzielCiag(x).Trim.Substring(0, 1) = "-" Then
                                     listaKolumnZaprzeczen.Add(True)
-                                    ogrOperacyjny.Add("+")
+                                    If listaKolumn.Count > 0 Then
+                                        ogrOperacyjny.Add("+")
+                                    End If
                                     listaKolumn.Add(podzielCiag(x).Trim.Substring(1, podzielCiag(x).Length - 2))
                                     ogrOperacyjny.Add(podzielCiag(x).Trim.Substring(podzielCiag(x).Length - 1))
                                 Else
@@ -1353,11 +1362,11 @@ Public Class Form1
             If e.RowIndex >= 0 Then
                 If IsDBNull(DataGridView2.Rows(e.RowIndex).Cells(0).Value) = False Then
                     Dim listaTupli As New List(Of Tuple(Of String, Double))
-                    Dim skala As Integer = DoubleTrackBar1.ValueRight - DoubleTrackBar1.ValueLeft
+                    Dim skala As Integer = dlugoscWycinka
                     For j As Integer = 0 To DICT2.Count - 1
-                        ' The slice is read from the track bar now, not the one used by Start.
-                        ' Moving the slider after Start therefore changes which rows match.
-                        Dim stringztuplici As String = DICT2(j).Item1.ToString.Substring(DoubleTrackBar1.ValueLeft, skala)
+                        ' The slice is the one used by Start, so moving the slider afterwards
+                        ' does not change which rows match.
+                        Dim stringztuplici As String = DICT2(j).Item1.ToString.Substring(poczatekWycinka, skala)
                         If stringztuplici = DataGridView2.Rows(e.RowIndex).Cells(0).Value Then
                             listaTupli.Add(DICT2(j))
                         End If

@@ -268,42 +268,45 @@ Public Class Form2
         ' Each band loop samples the normal density over its own range of standard deviations. The
         ' step is |mean + 3σ|/100, so it depends on the mean's size as well as σ. For example,
         ' mean 10 and σ 2 give a step of 0.16, and the full ±3σ range of 12 then holds about 76
-        ' points.
-        For x As Double = srednia - 1 * odchsta To srednia - 0 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
+        ' points. A zero step would never end the loops: it becomes 6σ/100 then, or 1 when σ is
+        ' zero too and the range is a single point.
+        Dim krok As Double = Math.Abs(srednia + 3 * odchsta) / 100
+        If krok = 0 Then krok = If(odchsta = 0, 1, 6 * odchsta / 100)
+        For x As Double = srednia - 1 * odchsta To srednia - 0 * odchsta Step krok
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(2).Points.AddXY(x, wynik / stala)
         Next
-        For x As Double = srednia + 0 * odchsta To srednia + 1 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
+        For x As Double = srednia + 0 * odchsta To srednia + 1 * odchsta Step krok
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(5).Points.AddXY(x, wynik / stala)
         Next
 
 
-        For x As Double = srednia - 3 * odchsta To srednia - 2 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 3 * odchsta To srednia - 2 * odchsta Step krok
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(3).Points.AddXY(x, wynik / stala)
         Next
-        For x As Double = srednia - 2 * odchsta To srednia - 1 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 2 * odchsta To srednia - 1 * odchsta Step krok
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(4).Points.AddXY(x, wynik / stala)
         Next
-        For x As Double = srednia - 1 * odchsta To srednia + 2 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 1 * odchsta To srednia + 2 * odchsta Step krok
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(1).Points.AddXY(x, wynik / stala)
         Next
-        For x As Double = srednia - 2 * odchsta To srednia + 3 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 2 * odchsta To srednia + 3 * odchsta Step krok
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(0).Points.AddXY(x, wynik / stala)
         Next
         ' Only this full ±3σ pass fills DICT3, so DICT3's size decides how many slider positions
         ' exist.
-        For x As Double = srednia - 3 * odchsta To srednia + 3 * odchsta Step (Math.Abs(srednia + 3 * odchsta) / 100)
+        For x As Double = srednia - 3 * odchsta To srednia + 3 * odchsta Step krok
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(7).Points.AddXY(x, wynik / stala)
@@ -372,8 +375,8 @@ Public Class Form2
                 ' Row indexes are renumbered so that chart X values follow the grid's current
                 ' order after a sort.
                 DataGridView1.Rows(x).Cells(0).Value = x
-                ' Cell values are converted implicitly, so text that is not numeric in the value
-                ' column throws here.
+                ' Cell values are converted implicitly. CellValidating keeps text that is not
+                ' numeric out of the value column, as it would throw here.
                 listamediany.Add(DataGridView1.Rows(x).Cells(2).Value)
                 srednia += DataGridView1.Rows(x).Cells(2).Value
             Next
@@ -416,6 +419,13 @@ Public Class Form2
 
     Private Sub DataGridView1_ColumnSortModeChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewColumnEventArgs) Handles DataGridView1.ColumnSortModeChanged
         reedit()
+    End Sub
+
+    Private Sub DataGridView1_CellValidating(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellValidatingEventArgs) Handles DataGridView1.CellValidating
+        ' Only a number may be left in the value column; Esc brings the old value back.
+        If e.ColumnIndex = 2 And IsNumeric(e.FormattedValue) = False Then
+            e.Cancel = True
+        End If
     End Sub
 
     Private Sub DataGridView1_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellEndEdit

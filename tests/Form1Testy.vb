@@ -86,7 +86,7 @@ Public Class Form1Testy
         Start("Kolumna2 - Kolumna3")
         Assert.Equal(3, okno.DataGridView2.Rows.Count)
         Dim czternasta As DataGridViewRow = okno.DataGridView2.Rows(0)
-        Assert.Equal({"14", 2.5, 2, 0, 2.5, 0.25, 0.5, 0.5, 3.0, 0.0, "Szczegóły"}, czternasta.Cells.Cast(Of DataGridViewCell).Select(Function(k) k.Value).ToArray)
+        Assert.Equal({"14", 2.5, 2, 0, 2.5, 0.25, 0.5, 0.5, 3.0, 2.0, "Szczegóły"}, czternasta.Cells.Cast(Of DataGridViewCell).Select(Function(k) k.Value).ToArray)
         Assert.Equal(Drawing.Color.YellowGreen, czternasta.Cells(2).Style.BackColor)
         Dim pietnasta As DataGridViewRow = okno.DataGridView2.Rows(1)
         Assert.Equal({"15", -1.0, 1, 1, -1.0, 9.0, 3.0, 3.0, 2.0, -4.0, "Szczegóły"}, pietnasta.Cells.Cast(Of DataGridViewCell).Select(Function(k) k.Value).ToArray)
@@ -97,6 +97,7 @@ Public Class Form1Testy
 
     <Theory>
     <InlineData("Kolumna2 - Kolumna3 + Kolumna4", 3.0, 2.5)>
+    <InlineData("Kolumna2 - (Kolumna3) + Kolumna4", 3.0, 2.5)>
     <InlineData("(Kolumna2 - Kolumna3) / Kolumna4", 2.0, 4.0)>
     <InlineData("Kolumna2 * Kolumna3 / Kolumna4 - Kolumna4", 14.0, 5.5)>
     Public Sub Start_LiczyWzorWedlugKolejnosciDzialan(ByVal wzor As String, ByVal pierwszy As Double, ByVal czwarty As Double)

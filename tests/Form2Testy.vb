@@ -4,6 +4,8 @@ Public Class Form2Testy
     <Fact>
     Public Sub Szczegoly_PokazujaGrupeIPrzeliczaja()
         Start("Kolumna2 - Kolumna3")
+        ' The slider moved after Start does not change the group's rows.
+        okno.DoubleTrackBar1.ValueRight = 5
         Dim szczegoly As Form2 = OtworzSzczegoly(0)
         Assert.Equal("Szczegóły - ttc_godziny.csv", szczegoly.Text)
         Assert.Equal({"14:30:00", "14:45:00"}, szczegoly.DataGridView1.Rows.Cast(Of DataGridViewRow).Select(Function(w) w.Cells(1).Value).ToArray)
@@ -24,11 +26,20 @@ Public Class Form2Testy
     End Sub
 
     <Fact>
-    Public Sub Szczegoly_GrupaZUjemnaSredniaMaGestosc()
-        Start("Kolumna2", {"09:00:00;-2", "09:10:00;-2.5", "09:20:00;-1.5"})
+    Public Sub Szczegoly_GrupaZUjemnaLubZerowaSredniaMaGestosc()
+        ' In group 10 mean + 3σ is zero (mean -3, σ 1); group 11 is all zeros.
+        Start("Kolumna2", {"09:00:00;-2", "09:10:00;-2.5", "09:20:00;-1.5", "10:00:00;-4", "10:10:00;-2", "11:00:00;0", "11:10:00;0"})
         Dim szczegoly As Form2 = OtworzSzczegoly(0)
         Assert.Equal(-2.0, CDbl(szczegoly.DataGridView2.Rows(0).Cells(1).Value), 10)
         Assert.True(szczegoly.Chart1.Series(7).Points.Count > 50)
+        szczegoly.Dispose()
+        szczegoly = OtworzSzczegoly(1)
+        Assert.Equal(-3.0, CDbl(szczegoly.DataGridView2.Rows(0).Cells(1).Value), 10)
+        Assert.True(szczegoly.Chart1.Series(7).Points.Count > 50)
+        szczegoly.Dispose()
+        szczegoly = OtworzSzczegoly(2)
+        Assert.Equal(0.0, CDbl(szczegoly.DataGridView2.Rows(0).Cells(1).Value))
+        Assert.Equal(1, szczegoly.Chart1.Series(7).Points.Count)
     End Sub
 
     <Fact>
