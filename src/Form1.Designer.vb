@@ -115,6 +115,7 @@ Partial Class Form1
         '
         'Button1
         '
+        Me.Button1.Enabled = False
         Me.Button1.Location = New System.Drawing.Point(275, 35)
         Me.Button1.Name = "Button1"
         Me.Button1.Size = New System.Drawing.Size(87, 23)

@@ -59,9 +59,9 @@ Public Class Form1
                 If .ShowDialog = Windows.Forms.DialogResult.OK Then
                     FileName = .FileName
 
-                    ' The first load only adds the table and enables the transform buttons. Later
-                    ' loads reset every selection, panel, result and table first, so ds.Tables(0)
-                    ' is always the current file.
+                    ' The first load only adds the table and enables "Odśwież" and the transform
+                    ' buttons. Later loads reset every selection, panel, result and table first, so
+                    ' ds.Tables(0) is always the current file.
                     If kontroler = False Then
 
                         Dim dt As DataTable = TworzTabele(FileName, If(TextBox1.Text.ToUpper = "VBTAB", vbTab, TextBox1.Text))
@@ -69,6 +69,7 @@ Public Class Form1
                         ds.Tables.Add(dt)
                         DataGridView1.DataSource = dt
                         kontroler = True
+                        Button1.Enabled = True
                         Button7.Enabled = True
                         Button8.Enabled = True
                         Button10.Enabled = True

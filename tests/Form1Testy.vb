@@ -4,6 +4,7 @@ Public Class Form1Testy
     <Fact>
     Public Sub Start_PokazujeOknoZPolamiNaglowkow()
         Assert.Equal("Trading time zones 1.1", okno.Text)
+        Assert.False(okno.Button1.Enabled)
         Assert.Contains("vbTab", okno.ToolTip1.GetToolTip(okno.Label6))
         Assert.Equal({True, True, False, False, False, False, False}, okno.listaCheckBoxow.Select(Function(box) box.Checked).ToArray)
         Assert.True(CType(okno.DataGridView2.Controls("CheckBoxNaglowkowWierszy"), CheckBox).Checked)
@@ -16,7 +17,7 @@ Public Class Form1Testy
         Assert.Equal("0.5", okno.DataGridView1.Rows(3).Cells("Kolumna4").Value)
         Assert.Equal({"Kolumna1", "Kolumna2", "Kolumna3", "Kolumna4"}, okno.Panel1.Controls.Cast(Of CheckBox).Select(Function(box) box.Text).ToArray)
         Assert.Equal(4, okno.Panel2.Controls.Count)
-        Assert.True(okno.Button7.Enabled And okno.Button8.Enabled And okno.Button10.Enabled)
+        Assert.True(okno.Button1.Enabled And okno.Button7.Enabled And okno.Button8.Enabled And okno.Button10.Enabled)
         Assert.Equal("Trading time zones 1.1 -ttc_dane.csv", okno.Text)
 
         Zaznacz(okno.Panel1, "Kolumna2")
