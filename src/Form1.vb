@@ -19,11 +19,11 @@ Public Class Form1
     ''' <summary>
     ''' Group key, a slice of the time text, mapped to the formula values of its rows.
     ''' </summary>
-    Dim DICT As New Dictionary(Of String, List(Of Double))
+    Dim wartosciGrup As New Dictionary(Of String, List(Of Double))
     ''' <summary>
     ''' Full time text and formula value of every row, in row order.
     ''' </summary>
-    Dim DICT2 As New List(Of Tuple(Of String, Double))
+    Dim wartosciWierszy As New List(Of Tuple(Of String, Double))
     ''' <summary>
     ''' Row-header corner box; when checked, the net gain share series is drawn.
     ''' </summary>
@@ -41,7 +41,7 @@ Public Class Form1
     Dim tekstPodzielny As String = ""
     ''' <summary>
     ''' Start and length of the slice that the last Start grouped by; the details window re-slices
-    ''' DICT2 with them.
+    ''' wartosciWierszy with them.
     ''' </summary>
     Dim poczatekWycinka As Integer
     Dim dlugoscWycinka As Integer
@@ -90,8 +90,8 @@ Public Class Form1
                         listaCheck.Clear()
 
                         rectList.Clear()
-                        DICT2.Clear()
-                        DICT.Clear()
+                        wartosciWierszy.Clear()
+                        wartosciGrup.Clear()
                         TextBox2.Text = ""
                         ds.Tables.Clear()
                         DataGridView1.DataSource = Nothing
@@ -358,8 +358,8 @@ Public Class Form1
 
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         Try
-            DICT.Clear()
-            DICT2.Clear()
+            wartosciGrup.Clear()
+            wartosciWierszy.Clear()
             Dim skala As Integer
             Dim kolumnaWartosciRzedna As String = ""
 
@@ -673,72 +673,72 @@ Public Class Form1
                 ' The group key is the slice of the time column text from ValueLeft, skala
                 ' characters long. With "14:30:00", ValueLeft 0 and ValueRight 2, the key is "14".
                 ' A text shorter than ValueRight makes Substring throw.
-                If DICT.ContainsKey(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala)) Then
-                    DICT(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala)).Add(wart_rzedna)
+                If wartosciGrup.ContainsKey(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala)) Then
+                    wartosciGrup(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala)).Add(wart_rzedna)
                 Else
                     Dim gal As New List(Of Double)
                     gal.Add(wart_rzedna)
-                    DICT.Add(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala), gal)
+                    wartosciGrup.Add(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala), gal)
                 End If
-                ' DICT2 keeps the full time text with each row's value in row order, so the
-                ' details window can re-slice it later.
-                DICT2.Add(Tuple.Create(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString, wart_rzedna))
+                ' wartosciWierszy keeps the full time text with each row's value in row order, so
+                ' the details window can re-slice it later.
+                wartosciWierszy.Add(Tuple.Create(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString, wart_rzedna))
             Next
 
             DataGridView2.Rows.Clear()
-            For Each liniaDICT As KeyValuePair(Of String, List(Of Double)) In DICT
+            For Each grupa As KeyValuePair(Of String, List(Of Double)) In wartosciGrup
                 DataGridView2.Rows.Add()
 
                 ' Result columns are fixed by index: 0 key, 1 mean, 2 gains, 3 losses, 4 median, 5
                 ' variance, 6 standard deviation, 7 mean absolute deviation, 8 highest, 9 lowest,
                 ' 10 details button. tworz_wykres and Form1_Load depend on this layout.
-                DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(0).Value = liniaDICT.Key
+                DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(0).Value = grupa.Key
                 Dim suma As Double = 0
                 Dim ile_dodatnich As Integer = 0
                 Dim ile_ujemnych As Integer = 0
-                Dim nbital As Double = liniaDICT.Value(0)
-                Dim nbitaldol As Double = liniaDICT.Value(0)
-                For l As Integer = 0 To liniaDICT.Value.Count - 1
-                    suma += liniaDICT.Value(l)
-                    If liniaDICT.Value(l) > nbital Then
-                        nbital = liniaDICT.Value(l)
+                Dim nbital As Double = grupa.Value(0)
+                Dim nbitaldol As Double = grupa.Value(0)
+                For l As Integer = 0 To grupa.Value.Count - 1
+                    suma += grupa.Value(l)
+                    If grupa.Value(l) > nbital Then
+                        nbital = grupa.Value(l)
                     End If
-                    If liniaDICT.Value(l) < nbitaldol Then
-                        nbitaldol = liniaDICT.Value(l)
+                    If grupa.Value(l) < nbitaldol Then
+                        nbitaldol = grupa.Value(l)
                     End If
                     ' A value of exactly zero counts as neither a gain nor a loss.
-                    If liniaDICT.Value(l) < 0 Then
+                    If grupa.Value(l) < 0 Then
                         ile_ujemnych += 1
-                    ElseIf liniaDICT.Value(l) > 0 Then
+                    ElseIf grupa.Value(l) > 0 Then
                         ile_dodatnich += 1
                     End If
                 Next
                 Dim mediana As Double = 0
-                ' Sort works in place, so the lists in DICT are left sorted after this. DICT2 is
-                ' unaffected.
-                liniaDICT.Value.Sort()
+                ' Sort works in place, so the lists in wartosciGrup are left sorted after this.
+                ' wartosciWierszy is unaffected.
+                grupa.Value.Sort()
                 ' Count / 2 is a Double and is converted back to an index. For 4 values the median
                 ' averages indices 2 and 1. For 5 values, Ceiling(2.5) - 1 picks index 2.
-                If liniaDICT.Value.Count Mod 2 = 0 Then
-                    mediana = (liniaDICT.Value(liniaDICT.Value.Count / 2) + liniaDICT.Value((liniaDICT.Value.Count / 2) - 1)) / 2
+                If grupa.Value.Count Mod 2 = 0 Then
+                    mediana = (grupa.Value(grupa.Value.Count / 2) + grupa.Value((grupa.Value.Count / 2) - 1)) / 2
                 Else
-                    mediana = liniaDICT.Value(Math.Ceiling((liniaDICT.Value.Count / 2)) - 1)
+                    mediana = grupa.Value(Math.Ceiling((grupa.Value.Count / 2)) - 1)
                 End If
 
                 ' From here on suma holds the mean.
-                suma /= liniaDICT.Value.Count
+                suma /= grupa.Value.Count
 
                 Dim wariancja As Double = 0
                 Dim odchylenie_prze As Double = 0
                 ' Variance divides by n, not n - 1, and odchylenie_prze is the mean absolute
                 ' deviation. For 1, 2, 3 the mean is 2, the variance 2/3, the standard deviation
                 ' about 0.816 and the mean absolute deviation 2/3.
-                For m = 0 To liniaDICT.Value.Count - 1
-                    odchylenie_prze += Math.Abs(liniaDICT.Value(m) - suma)
-                    wariancja += ((liniaDICT.Value(m) - suma) ^ 2)
+                For m = 0 To grupa.Value.Count - 1
+                    odchylenie_prze += Math.Abs(grupa.Value(m) - suma)
+                    wariancja += ((grupa.Value(m) - suma) ^ 2)
                 Next
-                wariancja /= liniaDICT.Value.Count
-                odchylenie_prze /= liniaDICT.Value.Count
+                wariancja /= grupa.Value.Count
+                odchylenie_prze /= grupa.Value.Count
 
                 DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(1).Value = suma
                 DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(2).Value = ile_dodatnich
@@ -1364,12 +1364,12 @@ Public Class Form1
                 If IsDBNull(DataGridView2.Rows(e.RowIndex).Cells(0).Value) = False Then
                     Dim listaTupli As New List(Of Tuple(Of String, Double))
                     Dim skala As Integer = dlugoscWycinka
-                    For j As Integer = 0 To DICT2.Count - 1
+                    For j As Integer = 0 To wartosciWierszy.Count - 1
                         ' The slice is the one used by Start, so moving the slider afterwards
                         ' does not change which rows match.
-                        Dim stringztuplici As String = DICT2(j).Item1.ToString.Substring(poczatekWycinka, skala)
+                        Dim stringztuplici As String = wartosciWierszy(j).Item1.ToString.Substring(poczatekWycinka, skala)
                         If stringztuplici = DataGridView2.Rows(e.RowIndex).Cells(0).Value Then
-                            listaTupli.Add(DICT2(j))
+                            listaTupli.Add(wartosciWierszy(j))
                         End If
                     Next
 

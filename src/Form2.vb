@@ -1,12 +1,12 @@
 Public Class Form2
-    Private DICT2 As List(Of Tuple(Of String, Double))
-    Private DICT3 As New List(Of Tuple(Of Double, Double))()
+    Private wartosciWierszy As List(Of Tuple(Of String, Double))
+    Private punktyGestosci As New List(Of Tuple(Of Double, Double))()
     Public Property MyData() As List(Of Tuple(Of String, Double))
         Get
-            Return DICT2
+            Return wartosciWierszy
         End Get
         Set(ByVal value As List(Of Tuple(Of String, Double)))
-            DICT2 = value
+            wartosciWierszy = value
         End Set
     End Property
     Private srednia As Double = 0
@@ -27,15 +27,15 @@ Public Class Form2
         s2 = 0
         SKE = 0
         Kur = 0
-        ' MyData must be set before the form loads, because DICT2 is read here.
-        For x As Integer = 0 To DICT2.Count - 1
+        ' MyData must be set before the form loads, because wartosciWierszy is read here.
+        For x As Integer = 0 To wartosciWierszy.Count - 1
             DataGridView1.Rows.Add()
             ' Column 0 holds the row index, which both charts use as the X value.
             DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(0).Value = x
-            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value = DICT2(x).Item1
-            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(2).Value = DICT2(x).Item2
-            listamediany.Add(DICT2(x).Item2)
-            srednia += DICT2(x).Item2
+            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value = wartosciWierszy(x).Item1
+            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(2).Value = wartosciWierszy(x).Item2
+            listamediany.Add(wartosciWierszy(x).Item2)
+            srednia += wartosciWierszy(x).Item2
         Next
         ' Sorting works on a copy, so the grid keeps the file's order.
         listamediany.Sort()
@@ -84,8 +84,8 @@ Public Class Form2
         Me.Text = "Szczegóły - " + System.IO.Path.GetFileName(Form1.FileName)
     End Sub
     ''' <summary>
-    ''' Rebuilds the grid from DICT2, the data as first passed in, which discards user edits, then
-    ''' recomputes every statistic and both charts.
+    ''' Rebuilds the grid from wartosciWierszy, the data as first passed in, which discards user
+    ''' edits, then recomputes every statistic and both charts.
     ''' </summary>
     Private Sub reload()
         DataGridView1.Rows.Clear()
@@ -98,13 +98,13 @@ Public Class Form2
         s2 = 0
         Kur = 0
         SKE = 0
-        For x As Integer = 0 To DICT2.Count - 1
+        For x As Integer = 0 To wartosciWierszy.Count - 1
             DataGridView1.Rows.Add()
             DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(0).Value = x
-            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value = DICT2(x).Item1
-            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(2).Value = DICT2(x).Item2
-            listamediany.Add(DICT2(x).Item2)
-            srednia += DICT2(x).Item2
+            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(1).Value = wartosciWierszy(x).Item1
+            DataGridView1.Rows(DataGridView1.Rows.Count - 1).Cells(2).Value = wartosciWierszy(x).Item2
+            listamediany.Add(wartosciWierszy(x).Item2)
+            srednia += wartosciWierszy(x).Item2
         Next
         listamediany.Sort()
         If listamediany.Count Mod 2 = 0 Then
@@ -204,7 +204,7 @@ Public Class Form2
             dane.Add(CDbl(DataGridView1.Rows(i).Cells(2).Value))
         Next
 
-        DICT3.Clear()
+        punktyGestosci.Clear()
 
         Chart1.Series.Clear()
 
@@ -304,26 +304,26 @@ Public Class Form2
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(0).Points.AddXY(x, wynik / stala)
         Next
-        ' Only this full ±3σ pass fills DICT3, so DICT3's size decides how many slider positions
-        ' exist.
+        ' Only this full ±3σ pass fills punktyGestosci, so its size decides how many slider
+        ' positions exist.
         For x As Double = srednia - 3 * odchsta To srednia + 3 * odchsta Step krok
             Dim stala As Double = odchsta * Math.Sqrt(2 * Math.PI)
             Dim wynik As Double = (Math.Exp(-Math.Pow(x - srednia, 2) / (2 * Math.Pow(odchsta, 2))))
             Chart1.Series(7).Points.AddXY(x, wynik / stala)
-            DICT3.Add(Tuple.Create(x, wynik / stala))
+            punktyGestosci.Add(Tuple.Create(x, wynik / stala))
         Next
         ' Maximum is set to the last index first, so the slider stays inside the new list. Mono's
         ' TrackBar keeps a Value above the new Maximum, so that Value is brought down to it.
-        TrackBar1.Maximum = DICT3.Count - 1
+        TrackBar1.Maximum = punktyGestosci.Count - 1
         If TrackBar1.Value > TrackBar1.Maximum Then TrackBar1.Value = TrackBar1.Maximum
-        Dim zmienna As Double = DICT3(TrackBar1.Value).Item1
-        Chart1.Series(8).Points.AddXY(zmienna, DICT3(TrackBar1.Value).Item2)
+        Dim zmienna As Double = punktyGestosci(TrackBar1.Value).Item1
+        Chart1.Series(8).Points.AddXY(zmienna, punktyGestosci(TrackBar1.Value).Item2)
         Label1.Text = zmienna.ToString
         Dim interval As Double = 1 / (Math.Sqrt(2 * Math.PI))
         ' The factor 1/√(2π) ≈ 0.3989 times exp(−z²/2), with z = (x − mean)/σ, is the standard
         ' normal density at z, shown as a percent. It is not divided by σ, so at the mean the
         ' label always reads 39.89 % whatever the spread.
-        Label3.Text = Math.Round((interval * Math.Exp((-(Math.Pow(((DICT3(TrackBar1.Value).Item1) - srednia) / odchsta, 2))) / 2)) * 100, 2).ToString + " %"
+        Label3.Text = Math.Round((interval * Math.Exp((-(Math.Pow(((punktyGestosci(TrackBar1.Value).Item1) - srednia) / odchsta, 2))) / 2)) * 100, 2).ToString + " %"
         ' This writes to wykres.Series(3), which only tworz_wykres creates, so tworz_wykres must
         ' run before this method.
         wykres.Series(3).Name = "Prognoza"
@@ -349,7 +349,7 @@ Public Class Form2
     ''' the forecast column all come from the new index.
     ''' </summary>
     Private Sub TrackBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
-        Dim zmienna As Double = DICT3(TrackBar1.Value).Item1
+        Dim zmienna As Double = punktyGestosci(TrackBar1.Value).Item1
         Label1.Text = zmienna.ToString
         tworz_wykres()
         tworz_wykres2(srednia, Math.Sqrt(s2))
@@ -358,8 +358,8 @@ Public Class Form2
         reedit()
     End Sub
     ''' <summary>
-    ''' Recomputes the statistics from the grid's current cells instead of DICT2, so edited values
-    ''' take effect.
+    ''' Recomputes the statistics from the grid's current cells instead of wartosciWierszy, so
+    ''' edited values take effect.
     ''' </summary>
     Private Sub reedit()
         If blokada = False Then
