@@ -7,7 +7,7 @@ Public Class Form1
     ''' <summary>
     ''' True once a file has been loaded; later loads reset all state first.
     ''' </summary>
-    Dim kontroler As Boolean = False
+    Dim wczytanoPlik As Boolean = False
     ''' <summary>
     ''' Formula columns in selection order. listawdzialan holds the operators between them, one
     ''' fewer than the columns.
@@ -62,13 +62,13 @@ Public Class Form1
                     ' The first load only adds the table and enables "Odśwież" and the transform
                     ' buttons. Later loads reset every selection, panel, result and table first, so
                     ' ds.Tables(0) is always the current file.
-                    If kontroler = False Then
+                    If wczytanoPlik = False Then
 
                         Dim dt As DataTable = TworzTabele(FileName, If(TextBox1.Text.ToUpper = "VBTAB", vbTab, TextBox1.Text))
 
                         ds.Tables.Add(dt)
                         DataGridView1.DataSource = dt
-                        kontroler = True
+                        wczytanoPlik = True
                         Button1.Enabled = True
                         Button7.Enabled = True
                         Button8.Enabled = True
@@ -361,7 +361,7 @@ Public Class Form1
             wartosciGrup.Clear()
             wartosciWierszy.Clear()
             Dim skala As Integer
-            Dim kolumnaWartosciRzedna As String = ""
+            Dim kolumnaOdcietych As String = ""
 
             Dim listaKolumnWyraznych As New List(Of String)
             Dim listaKolumnTekstow As New List(Of String)
@@ -375,7 +375,7 @@ Public Class Form1
             ' checked the name stays empty, and the cell lookup fails into the catch below.
             For Each elm In Panel2.Controls
                 If elm.checked = True Then
-                    kolumnaWartosciRzedna = elm.text
+                    kolumnaOdcietych = elm.text
                 End If
             Next
             ' skala is the slice length used for the group keys.
@@ -673,16 +673,16 @@ Public Class Form1
                 ' The group key is the slice of the time column text from ValueLeft, skala
                 ' characters long. With "14:30:00", ValueLeft 0 and ValueRight 2, the key is "14".
                 ' A text shorter than ValueRight makes Substring throw.
-                If wartosciGrup.ContainsKey(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala)) Then
-                    wartosciGrup(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala)).Add(wart_rzedna)
+                If wartosciGrup.ContainsKey(DataGridView1.Rows(j).Cells(kolumnaOdcietych).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala)) Then
+                    wartosciGrup(DataGridView1.Rows(j).Cells(kolumnaOdcietych).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala)).Add(wart_rzedna)
                 Else
-                    Dim gal As New List(Of Double)
-                    gal.Add(wart_rzedna)
-                    wartosciGrup.Add(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala), gal)
+                    Dim nowaGrupa As New List(Of Double)
+                    nowaGrupa.Add(wart_rzedna)
+                    wartosciGrup.Add(DataGridView1.Rows(j).Cells(kolumnaOdcietych).Value.ToString.Substring(DoubleTrackBar1.ValueLeft, skala), nowaGrupa)
                 End If
                 ' wartosciWierszy keeps the full time text with each row's value in row order, so
                 ' the details window can re-slice it later.
-                wartosciWierszy.Add(Tuple.Create(DataGridView1.Rows(j).Cells(kolumnaWartosciRzedna).Value.ToString, wart_rzedna))
+                wartosciWierszy.Add(Tuple.Create(DataGridView1.Rows(j).Cells(kolumnaOdcietych).Value.ToString, wart_rzedna))
             Next
 
             DataGridView2.Rows.Clear()
@@ -696,15 +696,15 @@ Public Class Form1
                 Dim suma As Double = 0
                 Dim ile_dodatnich As Integer = 0
                 Dim ile_ujemnych As Integer = 0
-                Dim nbital As Double = grupa.Value(0)
-                Dim nbitaldol As Double = grupa.Value(0)
+                Dim najwyzsza As Double = grupa.Value(0)
+                Dim najnizsza As Double = grupa.Value(0)
                 For l As Integer = 0 To grupa.Value.Count - 1
                     suma += grupa.Value(l)
-                    If grupa.Value(l) > nbital Then
-                        nbital = grupa.Value(l)
+                    If grupa.Value(l) > najwyzsza Then
+                        najwyzsza = grupa.Value(l)
                     End If
-                    If grupa.Value(l) < nbitaldol Then
-                        nbitaldol = grupa.Value(l)
+                    If grupa.Value(l) < najnizsza Then
+                        najnizsza = grupa.Value(l)
                     End If
                     ' A value of exactly zero counts as neither a gain nor a loss.
                     If grupa.Value(l) < 0 Then
@@ -754,8 +754,8 @@ Public Class Form1
                 DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(5).Value = wariancja
                 DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(6).Value = Math.Sqrt(wariancja)
                 DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(7).Value = odchylenie_prze
-                DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(8).Value = nbital
-                DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(9).Value = nbitaldol
+                DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(8).Value = najwyzsza
+                DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(9).Value = najnizsza
                 DataGridView2.Rows.Item(DataGridView2.Rows.Count - 1).Cells(10).Value = "Szczegóły"
 
             Next
@@ -1066,8 +1066,8 @@ Public Class Form1
     ''' </summary>
     Private Sub tworz_wykres()
         wykres.ChartAreas(0).AxisY.LabelStyle.Format = "N2"
-        Dim z9 As Double = 0
-        Dim z10 As Double = 0
+        Dim minimumY As Double = 0
+        Dim maksimumY As Double = 0
         wykres.Series.Clear()
         wykres.Series.Add(0)
         wykres.Series.Add(1)
@@ -1110,57 +1110,57 @@ Public Class Form1
         wykres.Series(7).BorderWidth = 2
         wykres.Series(7).ChartType = System.Windows.Forms.DataVisualization.Charting.SeriesChartType.StepLine
 
-        ' z9 and z10 are seeded from the first row of the last series drawn, so the range below
-        ' starts from a plotted value. If nothing is drawn, both stay 0. Reading Rows(0) needs at
-        ' least one result row.
+        ' minimumY and maksimumY are seeded from the first row of the last series drawn, so the
+        ' range below starts from a plotted value. If nothing is drawn, both stay 0. Reading
+        ' Rows(0) needs at least one result row.
         If listaCheckBoxow(5).Checked = True Then
             For j As Integer = 0 To DataGridView2.Rows.Count - 1
                 wykres.Series(1).Points.AddXY(DataGridView2.Rows(j).Cells(0).Value, DataGridView2.Rows(j).Cells(8).Value)
             Next
-            z9 = DataGridView2.Rows(0).Cells(8).Value
-            z10 = DataGridView2.Rows(0).Cells(8).Value
+            minimumY = DataGridView2.Rows(0).Cells(8).Value
+            maksimumY = DataGridView2.Rows(0).Cells(8).Value
         End If
         If listaCheckBoxow(6).Checked = True Then
             For j As Integer = 0 To DataGridView2.Rows.Count - 1
                 wykres.Series(2).Points.AddXY(DataGridView2.Rows(j).Cells(0).Value, DataGridView2.Rows(j).Cells(9).Value)
             Next
-            z9 = DataGridView2.Rows(0).Cells(9).Value
-            z10 = DataGridView2.Rows(0).Cells(9).Value
+            minimumY = DataGridView2.Rows(0).Cells(9).Value
+            maksimumY = DataGridView2.Rows(0).Cells(9).Value
         End If
         If listaCheckBoxow(0).Checked = True Then
             For j As Integer = 0 To DataGridView2.Rows.Count - 1
                 wykres.Series(6).Points.AddXY(DataGridView2.Rows(j).Cells(0).Value, DataGridView2.Rows(j).Cells(1).Value)
             Next
-            z9 = DataGridView2.Rows(0).Cells(1).Value
-            z10 = DataGridView2.Rows(0).Cells(1).Value
+            minimumY = DataGridView2.Rows(0).Cells(1).Value
+            maksimumY = DataGridView2.Rows(0).Cells(1).Value
         End If
         If listaCheckBoxow(1).Checked = True Then
             For j As Integer = 0 To DataGridView2.Rows.Count - 1
                 wykres.Series(7).Points.AddXY(DataGridView2.Rows(j).Cells(0).Value, DataGridView2.Rows(j).Cells(4).Value)
             Next
-            z9 = DataGridView2.Rows(0).Cells(4).Value
-            z10 = DataGridView2.Rows(0).Cells(4).Value
+            minimumY = DataGridView2.Rows(0).Cells(4).Value
+            maksimumY = DataGridView2.Rows(0).Cells(4).Value
         End If
         If listaCheckBoxow(2).Checked = True Then
             For j As Integer = 0 To DataGridView2.Rows.Count - 1
                 wykres.Series(3).Points.AddXY(DataGridView2.Rows(j).Cells(0).Value, DataGridView2.Rows(j).Cells(5).Value)
             Next
-            z9 = DataGridView2.Rows(0).Cells(5).Value
-            z10 = DataGridView2.Rows(0).Cells(5).Value
+            minimumY = DataGridView2.Rows(0).Cells(5).Value
+            maksimumY = DataGridView2.Rows(0).Cells(5).Value
         End If
         If listaCheckBoxow(3).Checked = True Then
             For j As Integer = 0 To DataGridView2.Rows.Count - 1
                 wykres.Series(4).Points.AddXY(DataGridView2.Rows(j).Cells(0).Value, DataGridView2.Rows(j).Cells(6).Value)
             Next
-            z9 = DataGridView2.Rows(0).Cells(6).Value
-            z10 = DataGridView2.Rows(0).Cells(6).Value
+            minimumY = DataGridView2.Rows(0).Cells(6).Value
+            maksimumY = DataGridView2.Rows(0).Cells(6).Value
         End If
         If listaCheckBoxow(4).Checked = True Then
             For j As Integer = 0 To DataGridView2.Rows.Count - 1
                 wykres.Series(5).Points.AddXY(DataGridView2.Rows(j).Cells(0).Value, DataGridView2.Rows(j).Cells(7).Value)
             Next
-            z9 = DataGridView2.Rows(0).Cells(7).Value
-            z10 = DataGridView2.Rows(0).Cells(7).Value
+            minimumY = DataGridView2.Rows(0).Cells(7).Value
+            maksimumY = DataGridView2.Rows(0).Cells(7).Value
         End If
         Dim dodatnie As Double = 0
         Dim ujemne As Double = 0
@@ -1195,24 +1195,24 @@ Public Class Form1
                 proporcja *= maks
                 wykres.Series(0).Points.AddXY(DataGridView2.Rows(j).Cells(0).Value, proporcja)
             Next
-            z9 = wykres.Series(0).Points(0).YValues(0)
-            z10 = wykres.Series(0).Points(0).YValues(0)
+            minimumY = wykres.Series(0).Points(0).YValues(0)
+            maksimumY = wykres.Series(0).Points(0).YValues(0)
         End If
 
         ' Widens the seed to the lowest and highest point over all series. These become the exact
         ' Y axis limits.
         For i As Integer = 0 To wykres.Series.Count - 1
             For j As Integer = 0 To wykres.Series(i).Points.Count - 1
-                If wykres.Series(i).Points(j).YValues(0) > z10 Then
-                    z10 = wykres.Series(i).Points(j).YValues(0)
+                If wykres.Series(i).Points(j).YValues(0) > maksimumY Then
+                    maksimumY = wykres.Series(i).Points(j).YValues(0)
                 End If
-                If wykres.Series(i).Points(j).YValues(0) < z9 Then
-                    z9 = wykres.Series(i).Points(j).YValues(0)
+                If wykres.Series(i).Points(j).YValues(0) < minimumY Then
+                    minimumY = wykres.Series(i).Points(j).YValues(0)
                 End If
             Next
         Next
-        wykres.ChartAreas(0).AxisY.Minimum = Val(z9)
-        wykres.ChartAreas(0).AxisY.Maximum = Val(z10)
+        wykres.ChartAreas(0).AxisY.Minimum = Val(minimumY)
+        wykres.ChartAreas(0).AxisY.Maximum = Val(maksimumY)
     End Sub
 
     Private Sub wykres_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles wykres.DoubleClick
@@ -1282,8 +1282,8 @@ Public Class Form1
             For j As Integer = 0 To DataGridView2.ColumnCount - 2
                 If j <> 2 And j <> 3 And j <> 0 Then
                     Dim rec As Rectangle = DataGridView2.GetCellDisplayRectangle(DataGridView2.Columns(j).Index, -1, True)
-                    Dim pointLocacja As New Point
-                    pointLocacja.Y = 3
+                    Dim polozenie As New Point
+                    polozenie.Y = 3
                     If rec.Width >= DataGridView2.Columns(j).Width - 20 Then
                         ' A box whose header starts within 20 pixels of the grid's left edge is
                         ' hidden.
@@ -1293,9 +1293,9 @@ Public Class Form1
                             ' column scrolled off the left starts at the visible edge. Later boxes
                             ' are right-aligned using the full column width.
                             If czyPierwszy Then
-                                pointLocacja.X = rec.Location.X + rec.Width - 20
+                                polozenie.X = rec.Location.X + rec.Width - 20
                             Else
-                                pointLocacja.X = (rec.Location.X) + DataGridView2.Columns(j).Width - 20
+                                polozenie.X = (rec.Location.X) + DataGridView2.Columns(j).Width - 20
                             End If
                             czyPierwszy = False
 
@@ -1303,7 +1303,7 @@ Public Class Form1
                             listaCheckBoxow(licznikCheckBox).Visible = False
                         End If
 
-                        listaCheckBoxow(licznikCheckBox).Location = pointLocacja
+                        listaCheckBoxow(licznikCheckBox).Location = polozenie
                         licznikCheckBox += 1
                     Else
                         If rec.Location.X > 20 Then
@@ -1311,7 +1311,7 @@ Public Class Form1
                                 If rec.Location.X > 0 Then
                                     If rec.Width > 20 Then
                                         listaCheckBoxow(licznikCheckBox).Visible = True
-                                        pointLocacja.X = rec.Location.X + rec.Width - 20
+                                        polozenie.X = rec.Location.X + rec.Width - 20
                                         czyPierwszy = False
                                     Else
                                         listaCheckBoxow(licznikCheckBox).Visible = False
@@ -1323,7 +1323,7 @@ Public Class Form1
                         Else
                             listaCheckBoxow(licznikCheckBox).Visible = False
                         End If
-                        listaCheckBoxow(licznikCheckBox).Location = pointLocacja
+                        listaCheckBoxow(licznikCheckBox).Location = polozenie
                         licznikCheckBox += 1
                     End If
                     rectList.Add(rec)
@@ -1367,8 +1367,8 @@ Public Class Form1
                     For j As Integer = 0 To wartosciWierszy.Count - 1
                         ' The slice is the one used by Start, so moving the slider afterwards
                         ' does not change which rows match.
-                        Dim stringztuplici As String = wartosciWierszy(j).Item1.ToString.Substring(poczatekWycinka, skala)
-                        If stringztuplici = DataGridView2.Rows(e.RowIndex).Cells(0).Value Then
+                        Dim wycinek As String = wartosciWierszy(j).Item1.ToString.Substring(poczatekWycinka, skala)
+                        If wycinek = DataGridView2.Rows(e.RowIndex).Cells(0).Value Then
                             listaTupli.Add(wartosciWierszy(j))
                         End If
                     Next
@@ -1387,15 +1387,15 @@ Public Class Form1
             ' Each new value is computed from the untouched copy. Otherwise row z - 1 would
             ' already hold a difference when row z is computed. Prices 100, 102, 99 become 2 and
             ' -3.
-            Dim r20 As DataSet = ds.Copy
+            Dim kopia As DataSet = ds.Copy
             ' Row 0 has no predecessor, so it is skipped and then deleted.
             For z = 1 To ds.Tables(0).Rows.Count - 1
                 For g = 0 To listawybranychcheckboxow.Count - 1
                     ' Cells must hold numeric text. The dot is swapped for a comma before the
                     ' implicit Double conversion, as in Button2_Click.
-                    Dim r5val As Double = Replace(r20.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text), ".", ",")
-                    Dim r6val As Double = Replace(r20.Tables(0).Rows(z - 1)(listawybranychcheckboxow(g).Text), ".", ",")
-                    ds.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text) = (r5val - r6val)
+                    Dim biezaca As Double = Replace(kopia.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text), ".", ",")
+                    Dim poprzednia As Double = Replace(kopia.Tables(0).Rows(z - 1)(listawybranychcheckboxow(g).Text), ".", ",")
+                    ds.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text) = (biezaca - poprzednia)
                 Next
             Next
             ds.Tables(0).Rows(0).Delete()
@@ -1409,14 +1409,14 @@ Public Class Form1
 
     Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         If listawybranychcheckboxow.Count > 0 Then
-            Dim r20 As DataSet = ds.Copy
+            Dim kopia As DataSet = ds.Copy
             For z = 1 To ds.Tables(0).Rows.Count - 1
                 For g = 0 To listawybranychcheckboxow.Count - 1
-                    Dim r5val As Double = Replace(r20.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text), ".", ",")
-                    Dim r6val As Double = Replace(r20.Tables(0).Rows(z - 1)(listawybranychcheckboxow(g).Text), ".", ",")
+                    Dim biezaca As Double = Replace(kopia.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text), ".", ",")
+                    Dim poprzednia As Double = Replace(kopia.Tables(0).Rows(z - 1)(listawybranychcheckboxow(g).Text), ".", ",")
                     ' Log return ln(current / previous): 100, 102, 99 give about 0.0198 and
                     ' -0.0299. A ratio of 0 gives -Infinity and a negative ratio gives NaN.
-                    ds.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text) = Math.Log(r5val / r6val)
+                    ds.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text) = Math.Log(biezaca / poprzednia)
                 Next
             Next
             ds.Tables(0).Rows(0).Delete()
@@ -1429,15 +1429,15 @@ Public Class Form1
 
     Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         If listawybranychcheckboxow.Count > 0 Then
-            Dim r20 As DataSet = ds.Copy
+            Dim kopia As DataSet = ds.Copy
             For z = 1 To ds.Tables(0).Rows.Count - 1
                 For g = 0 To listawybranychcheckboxow.Count - 1
-                    Dim r5val As Double = Replace(r20.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text), ".", ",")
-                    Dim r6val As Double = Replace(r20.Tables(0).Rows(z - 1)(listawybranychcheckboxow(g).Text), ".", ",")
+                    Dim biezaca As Double = Replace(kopia.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text), ".", ",")
+                    Dim poprzednia As Double = Replace(kopia.Tables(0).Rows(z - 1)(listawybranychcheckboxow(g).Text), ".", ",")
                     ' Relative change against the previous row: 100, 102, 99 give 0.02 and about
                     ' -0.0294. A previous value of 0 yields an infinite or NaN result rather than
                     ' an error.
-                    ds.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text) = (r5val - r6val) / r6val
+                    ds.Tables(0).Rows(z)(listawybranychcheckboxow(g).Text) = (biezaca - poprzednia) / poprzednia
                 Next
             Next
             ds.Tables(0).Rows(0).Delete()
