@@ -68,11 +68,11 @@ Public Class Form2
         ' These are the sample-size factors for the excess kurtosis. With three or fewer values,
         ' (nn − 2) or (nn − 3) is zero, so the Double division makes the result Infinity or NaN
         ' rather than throwing.
-        Dim one As Double = nn * (nn + 1) / (nn - 1) * (1 / (nn - 2)) * (1 / (nn - 3))
-        Dim two As Double = (3 * Math.Pow((nn - 1), 2)) / (nn - 2) * (1 / (nn - 3))
+        Dim czynnikKurtozy As Double = nn * (nn + 1) / (nn - 1) * (1 / (nn - 2)) * (1 / (nn - 3))
+        Dim poprawkaKurtozy As Double = (3 * Math.Pow((nn - 1), 2)) / (nn - 2) * (1 / (nn - 3))
         ' Load divides the summed fourth powers by s2² once, while reload and reedit divide each
         ' term. Both give the same value.
-        Kur = one * (Kur / Math.Pow(s2, 2)) - two
+        Kur = czynnikKurtozy * (Kur / Math.Pow(s2, 2)) - poprawkaKurtozy
         DataGridView2.Rows(0).Cells(2).Value = Math.Sqrt(s2) 'stdev(OFFSET($B$14;1;MATCH($M$16;$B$14:$B$1020);$K$14))
         ' Skewness is n·Σd³ / ((n−1)(n−2)·s³), where s² is the squared deviations divided by n.
         ' With two or fewer values the denominator is zero.
@@ -129,9 +129,9 @@ Public Class Form2
             Kur += Math.Pow(listamediany.Item(i) - srednia, 4) / Math.Pow(s2, 2)
         Next
         Dim nn As Integer = listamediany.Count()
-        Dim one As Double = nn * (nn + 1) / (nn - 1) * (1 / (nn - 2)) * (1 / (nn - 3))
-        Dim two As Double = (3 * Math.Pow((nn - 1), 2)) / (nn - 2) * (1 / (nn - 3))
-        Kur = one * Kur - two
+        Dim czynnikKurtozy As Double = nn * (nn + 1) / (nn - 1) * (1 / (nn - 2)) * (1 / (nn - 3))
+        Dim poprawkaKurtozy As Double = (3 * Math.Pow((nn - 1), 2)) / (nn - 2) * (1 / (nn - 3))
+        Kur = czynnikKurtozy * Kur - poprawkaKurtozy
         DataGridView2.Rows(0).Cells(2).Value = Math.Sqrt(s2) 'stdev(OFFSET($B$14;1;MATCH($M$16;$B$14:$B$1020);$K$14))
         SKE = (listamediany.Count * SKE) / ((listamediany.Count - 1) * (listamediany.Count - 2) * Math.Pow(Math.Sqrt(s2), 3))
         DataGridView3.Rows(0).Cells(0).Value = SKE
@@ -175,8 +175,8 @@ Public Class Form2
         Next
     End Sub
 
-    Private wykres_s As System.Drawing.Size
-    Private wykres_p As System.Drawing.Point
+    Private rozmiarWykresu As System.Drawing.Size
+    Private polozenieWykresu As System.Drawing.Point
     ''' <summary>
     ''' Double-click toggles the chart between filling the form and its earlier bounds. Size and
     ''' location are stored before docking, because docking overwrites them.
@@ -186,11 +186,11 @@ Public Class Form2
         If wykres.Dock = System.Windows.Forms.DockStyle.Fill Then
             wykres.Dock = System.Windows.Forms.DockStyle.None
             wykres.Anchor = AnchorStyles.Top Or AnchorStyles.Right Or AnchorStyles.Left
-            wykres.Size = wykres_s
-            wykres.Location = wykres_p
+            wykres.Size = rozmiarWykresu
+            wykres.Location = polozenieWykresu
         Else
-            wykres_s = wykres.Size
-            wykres_p = wykres.Location
+            rozmiarWykresu = wykres.Size
+            polozenieWykresu = wykres.Location
             wykres.Dock = System.Windows.Forms.DockStyle.Fill
         End If
     End Sub
@@ -316,14 +316,14 @@ Public Class Form2
         ' TrackBar keeps a Value above the new Maximum, so that Value is brought down to it.
         TrackBar1.Maximum = punktyGestosci.Count - 1
         If TrackBar1.Value > TrackBar1.Maximum Then TrackBar1.Value = TrackBar1.Maximum
-        Dim zmienna As Double = punktyGestosci(TrackBar1.Value).Item1
-        Chart1.Series(8).Points.AddXY(zmienna, punktyGestosci(TrackBar1.Value).Item2)
-        Label1.Text = zmienna.ToString
-        Dim interval As Double = 1 / (Math.Sqrt(2 * Math.PI))
+        Dim wybranaWartosc As Double = punktyGestosci(TrackBar1.Value).Item1
+        Chart1.Series(8).Points.AddXY(wybranaWartosc, punktyGestosci(TrackBar1.Value).Item2)
+        Label1.Text = wybranaWartosc.ToString
+        Dim stalaNormalna As Double = 1 / (Math.Sqrt(2 * Math.PI))
         ' The factor 1/√(2π) ≈ 0.3989 times exp(−z²/2), with z = (x − mean)/σ, is the standard
         ' normal density at z, shown as a percent. It is not divided by σ, so at the mean the
         ' label always reads 39.89 % whatever the spread.
-        Label3.Text = Math.Round((interval * Math.Exp((-(Math.Pow(((punktyGestosci(TrackBar1.Value).Item1) - srednia) / odchsta, 2))) / 2)) * 100, 2).ToString + " %"
+        Label3.Text = Math.Round((stalaNormalna * Math.Exp((-(Math.Pow(((punktyGestosci(TrackBar1.Value).Item1) - srednia) / odchsta, 2))) / 2)) * 100, 2).ToString + " %"
         ' This writes to wykres.Series(3), which only tworz_wykres creates, so tworz_wykres must
         ' run before this method.
         wykres.Series(3).Name = "Prognoza"
@@ -332,7 +332,7 @@ Public Class Form2
         wykres.Series(3).ChartType = DataVisualization.Charting.SeriesChartType.Column
         ' The value picked on the slider is drawn as one extra column at x = row count, one step
         ' past the last data index.
-        wykres.Series(3).Points.AddXY(DataGridView1.Rows.Count, zmienna)
+        wykres.Series(3).Points.AddXY(DataGridView1.Rows.Count, wybranaWartosc)
     End Sub
     ''' <summary>
     ''' Long overflows for results above 20!, so larger inputs throw.
@@ -349,8 +349,8 @@ Public Class Form2
     ''' the forecast column all come from the new index.
     ''' </summary>
     Private Sub TrackBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
-        Dim zmienna As Double = punktyGestosci(TrackBar1.Value).Item1
-        Label1.Text = zmienna.ToString
+        Dim wybranaWartosc As Double = punktyGestosci(TrackBar1.Value).Item1
+        Label1.Text = wybranaWartosc.ToString
         tworz_wykres()
         tworz_wykres2(srednia, Math.Sqrt(s2))
     End Sub
@@ -402,9 +402,9 @@ Public Class Form2
                 Kur += Math.Pow(listamediany.Item(i) - srednia, 4) / Math.Pow(s2, 2)
             Next
             Dim nn As Integer = listamediany.Count()
-            Dim one As Double = nn * (nn + 1) / (nn - 1) * (1 / (nn - 2)) * (1 / (nn - 3))
-            Dim two As Double = (3 * Math.Pow((nn - 1), 2)) / (nn - 2) * (1 / (nn - 3))
-            Kur = one * Kur - two
+            Dim czynnikKurtozy As Double = nn * (nn + 1) / (nn - 1) * (1 / (nn - 2)) * (1 / (nn - 3))
+            Dim poprawkaKurtozy As Double = (3 * Math.Pow((nn - 1), 2)) / (nn - 2) * (1 / (nn - 3))
+            Kur = czynnikKurtozy * Kur - poprawkaKurtozy
             DataGridView2.Rows(0).Cells(2).Value = Math.Sqrt(s2) 'stdev(OFFSET($B$14;1;MATCH($M$16;$B$14:$B$1020);$K$14))
             SKE = (listamediany.Count * SKE) / ((listamediany.Count - 1) * (listamediany.Count - 2) * Math.Pow(Math.Sqrt(s2), 3))
             DataGridView3.Rows(0).Cells(0).Value = SKE
