@@ -14,8 +14,8 @@ Public Class Form1
     ''' </summary>
     Dim listawybranychcheckboxow As New List(Of CheckBox)
     Dim listawdzialan As New List(Of String)
-    Dim listaCheck2 As New List(Of CheckBox)
-    Dim listaCheck As New List(Of CheckBox)
+    Dim listaCheckRzednych As New List(Of CheckBox)
+    Dim listaCheckOdcietych As New List(Of CheckBox)
     ''' <summary>
     ''' Group key, a slice of the time text, mapped to the formula values of its rows.
     ''' </summary>
@@ -86,8 +86,8 @@ Public Class Form1
 
                         listawdzialan.Clear()
 
-                        listaCheck2.Clear()
-                        listaCheck.Clear()
+                        listaCheckRzednych.Clear()
+                        listaCheckOdcietych.Clear()
 
                         rectList.Clear()
                         wartosciWierszy.Clear()
@@ -111,8 +111,8 @@ Public Class Form1
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         Panel2.Controls.Clear()
-        listaCheck.Clear()
-        listaCheck2.Clear()
+        listaCheckOdcietych.Clear()
+        listaCheckRzednych.Clear()
         listawybranychcheckboxow.Clear()
         listawdzialan.Clear()
         Panel1.Controls.Clear()
@@ -231,35 +231,35 @@ Public Class Form1
             Dim check As New CheckBox
             check.Text = dt.Columns(i).ColumnName
             check.Location = New Point(5, 5 + i * 25)
-            AddHandler check.CheckedChanged, AddressOf clickcheck2
+            AddHandler check.CheckedChanged, AddressOf clickcheckRzednych
             Panel1.Controls.Add(check)
-            listaCheck2.Add(check)
+            listaCheckRzednych.Add(check)
 
             Dim check2 As New CheckBox
             check2.Text = dt.Columns(i).ColumnName
             check2.Location = New Point(5, 5 + i * 25)
-            AddHandler check2.CheckedChanged, AddressOf clickcheck
+            AddHandler check2.CheckedChanged, AddressOf clickcheckOdcietych
             Panel2.Controls.Add(check2)
-            listaCheck.Add(check2)
+            listaCheckOdcietych.Add(check2)
         Next
         Return dt
     End Function
 
-    Private Sub clickcheck(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub clickcheckOdcietych(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Checking a grouping column disables the other grouping boxes, so at most one is checked.
         ' It also clears and disables the same-named formula box so a column cannot be in both
         ' roles.
         If CType(sender, CheckBox).Checked = True Then
             Button2.Enabled = True
-            For j As Integer = 0 To listaCheck.Count - 1
-                If listaCheck(j).Checked <> True Then
-                    listaCheck(j).Enabled = False
+            For j As Integer = 0 To listaCheckOdcietych.Count - 1
+                If listaCheckOdcietych(j).Checked <> True Then
+                    listaCheckOdcietych(j).Enabled = False
                 End If
             Next
-            For j As Integer = 0 To listaCheck2.Count - 1
-                If listaCheck2(j).Text = CType(sender, CheckBox).Text Then
-                    listaCheck2(j).Checked = False
-                    listaCheck2(j).Enabled = False
+            For j As Integer = 0 To listaCheckRzednych.Count - 1
+                If listaCheckRzednych(j).Text = CType(sender, CheckBox).Text Then
+                    listaCheckRzednych(j).Checked = False
+                    listaCheckRzednych(j).Enabled = False
                 End If
             Next
             ' The track bar range comes from the first data row's text in the chosen column, so at
@@ -273,19 +273,19 @@ Public Class Form1
         Else
             Button2.Enabled = False
             DoubleTrackBar1.Enabled = False
-            For j As Integer = 0 To listaCheck.Count - 1
-                listaCheck(j).Enabled = True
+            For j As Integer = 0 To listaCheckOdcietych.Count - 1
+                listaCheckOdcietych(j).Enabled = True
             Next
-            For j As Integer = 0 To listaCheck2.Count - 1
-                If listaCheck2(j).Text = CType(sender, CheckBox).Text Then
-                    listaCheck2(j).Enabled = True
+            For j As Integer = 0 To listaCheckRzednych.Count - 1
+                If listaCheckRzednych(j).Text = CType(sender, CheckBox).Text Then
+                    listaCheckRzednych(j).Enabled = True
                 End If
             Next
 
         End If
     End Sub
 
-    Private Sub clickcheck2(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub clickcheckRzednych(ByVal sender As Object, ByVal e As System.EventArgs)
         ' With two or more columns selected, the operators are re-read from TextBox2 so operators
         ' typed by hand survive. The text is then rebuilt from the selected columns.
         If listawybranychcheckboxow.Count > 1 Then
@@ -461,8 +461,8 @@ Public Class Form1
                         Splittaj(l) = Trim(Splittaj(l))
                     Next
                     ' listawdzialan is reused here as scratch, so after a run it no longer holds
-                    ' the formula's operators. clickcheck2 reads them back from TextBox2 when more
-                    ' than one column is selected.
+                    ' the formula's operators. clickcheckRzednych reads them back from TextBox2 when
+                    ' more than one column is selected.
                     listawdzialan.Clear()
                     Dim tekst As String = listaKolumn(i)
                     Dim wzorzec As String = "[-+*/]"
