@@ -33,7 +33,6 @@ Public Class Form1
     ''' 7, 8 and 9.
     ''' </summary>
     Public listaCheckBoxow As New List(Of CheckBox)
-    Dim rectList As New List(Of Rectangle)
     Dim paintingcontrol As Boolean = False
     ''' <summary>
     ''' First-row sample of the grouping column, used for the slice preview.
@@ -89,7 +88,6 @@ Public Class Form1
                         listaCheckRzednych.Clear()
                         listaCheckOdcietych.Clear()
 
-                        rectList.Clear()
                         wartosciWierszy.Clear()
                         wartosciGrup.Clear()
                         TextBox2.Text = ""
@@ -147,12 +145,12 @@ Public Class Form1
         ' which tworz_wykres relies on.
         For j As Integer = 0 To DataGridView2.ColumnCount - 2
             If j <> 2 And j <> 3 And j <> 0 Then
-                Dim rec As Rectangle = DataGridView2.GetCellDisplayRectangle(DataGridView2.Columns(j).Index, -1, True)
+                Dim rec As Rectangle = DataGridView2.GetCellDisplayRectangle(j, -1, True)
                 rec.Y = 3
                 rec.X = rec.Location.X + rec.Width - 20
                 Dim check As New CheckBox
                 check.BackColor = Color.White
-                check.Name = DataGridView2.Columns(j).Name.ToString
+                check.Name = DataGridView2.Columns(j).Name
                 check.CheckAlign = ContentAlignment.MiddleCenter
                 check.Size = New Size(18, 18)
                 ' With 11 columns this checks only j = 1 and j = 4, so mean and median are drawn
@@ -171,7 +169,6 @@ Public Class Form1
                     check.Visible = False
                 End If
 
-                rectList.Add(rec)
                 DataGridView2.Controls.Add(check)
                 AddHandler check.CheckedChanged, AddressOf CheckBoxCheckChange
                 listaCheckBoxow.Add(check)
@@ -300,9 +297,9 @@ Public Class Form1
             For lus = 0 To listawybranychcheckboxow.Count - 2
                 TextBox2.Text &= " "
             Next
-            TextBox2.Text &= listawybranychcheckboxow(0).Text & " " & listawdzialan(0).ToLower & " " & listawybranychcheckboxow(1).Text & " "
+            TextBox2.Text &= listawybranychcheckboxow(0).Text & " " & listawdzialan(0) & " " & listawybranychcheckboxow(1).Text & " "
             For i = 1 To listawdzialan.Count - 1
-                TextBox2.Text &= listawdzialan(i).ToString & " " & listawybranychcheckboxow(i + 1).Text & " "
+                TextBox2.Text &= listawdzialan(i) & " " & listawybranychcheckboxow(i + 1).Text & " "
             Next
         End If
         If CType(sender, CheckBox).Checked Then
@@ -328,7 +325,7 @@ Public Class Form1
                     If listawdzialan.Count > 0 Then
                         TextBox2.Text = listawybranychcheckboxow(0).Text
                         For i = 1 To listawybranychcheckboxow.Count - 1
-                            TextBox2.Text &= listawdzialan(i - 1).ToString & " " & listawybranychcheckboxow(i).Text & " "
+                            TextBox2.Text &= listawdzialan(i - 1) & " " & listawybranychcheckboxow(i).Text & " "
                         Next
                     Else
                         TextBox2.Text = " " & listawybranychcheckboxow(0).Text & " "
@@ -341,7 +338,7 @@ Public Class Form1
                     If listawdzialan.Count > 0 Then
                         Dim z As String = " " & listawybranychcheckboxow(0).Text & " "
                         For i = 1 To listawybranychcheckboxow.Count - 1
-                            z &= listawdzialan(i - 1).ToString & " " & listawybranychcheckboxow(i).Text & " "
+                            z &= listawdzialan(i - 1) & " " & listawybranychcheckboxow(i).Text & " "
                         Next
                         TextBox2.Text = z
                     Else
@@ -363,14 +360,6 @@ Public Class Form1
             Dim skala As Integer
             Dim kolumnaOdcietych As String = ""
 
-            Dim listaKolumnWyraznych As New List(Of String)
-            Dim listaKolumnTekstow As New List(Of String)
-            ' Formula columns are read straight from the checked boxes in Panel1.
-            For Each elm In Panel1.Controls
-                If elm.checked = True Then
-                    listaKolumnWyraznych.Add(elm.text)
-                End If
-            Next
             ' Only the last checked box in Panel2 is kept as the grouping column. With none
             ' checked the name stays empty, and the cell lookup fails into the catch below.
             For Each elm In Panel2.Controls
@@ -1211,8 +1200,8 @@ Public Class Form1
                 End If
             Next
         Next
-        wykres.ChartAreas(0).AxisY.Minimum = Val(minimumY)
-        wykres.ChartAreas(0).AxisY.Maximum = Val(maksimumY)
+        wykres.ChartAreas(0).AxisY.Minimum = minimumY
+        wykres.ChartAreas(0).AxisY.Maximum = maksimumY
     End Sub
 
     Private Sub wykres_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles wykres.DoubleClick
@@ -1266,7 +1255,6 @@ Public Class Form1
     Private Sub DataGridView2_CellPainting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellPaintingEventArgs) Handles DataGridView2.CellPainting
         If paintingcontrol = False Then
 
-            rectList.Clear()
             ' The corner box is hidden when the row header is narrower than the box.
             If DataGridView2.RowHeadersWidth < 18 Then
                 CheckBoxNaglowkowWierszy.Visible = False
@@ -1281,7 +1269,7 @@ Public Class Form1
             ' it stays aligned with listaCheckBoxow.
             For j As Integer = 0 To DataGridView2.ColumnCount - 2
                 If j <> 2 And j <> 3 And j <> 0 Then
-                    Dim rec As Rectangle = DataGridView2.GetCellDisplayRectangle(DataGridView2.Columns(j).Index, -1, True)
+                    Dim rec As Rectangle = DataGridView2.GetCellDisplayRectangle(j, -1, True)
                     Dim polozenie As New Point
                     polozenie.Y = 3
                     If rec.Width >= DataGridView2.Columns(j).Width - 20 Then
@@ -1326,7 +1314,6 @@ Public Class Form1
                         listaCheckBoxow(licznikCheckBox).Location = polozenie
                         licznikCheckBox += 1
                     End If
-                    rectList.Add(rec)
                 End If
             Next
         End If
@@ -1335,7 +1322,6 @@ Public Class Form1
     Private Sub Button3_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim tekst As String = TextBox2.Text
         Dim wzorzec As String = "[-+*/]"
-        Dim tekst2 As String = ""
         For Each elm As Match In Regex.Matches(tekst, wzorzec)
             MsgBox(elm.Groups.Count.ToString)
             For j As Integer = 0 To elm.Groups.Count - 1
@@ -1363,11 +1349,10 @@ Public Class Form1
             If e.RowIndex >= 0 Then
                 If IsDBNull(DataGridView2.Rows(e.RowIndex).Cells(0).Value) = False Then
                     Dim listaTupli As New List(Of Tuple(Of String, Double))
-                    Dim skala As Integer = dlugoscWycinka
                     For j As Integer = 0 To wartosciWierszy.Count - 1
                         ' The slice is the one used by Start, so moving the slider afterwards
                         ' does not change which rows match.
-                        Dim wycinek As String = wartosciWierszy(j).Item1.ToString.Substring(poczatekWycinka, skala)
+                        Dim wycinek As String = wartosciWierszy(j).Item1.Substring(poczatekWycinka, dlugoscWycinka)
                         If wycinek = DataGridView2.Rows(e.RowIndex).Cells(0).Value Then
                             listaTupli.Add(wartosciWierszy(j))
                         End If

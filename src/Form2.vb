@@ -11,19 +11,14 @@ Public Class Form2
     End Property
     Private srednia As Double = 0
     Private mediana As Double = 0
-    Private b0 As Double = 0
-    Private b1 As Double = 0
     Private s2 As Double = 0
     Private SKE As Double = 0
     Private Kur As Double = 0
-    Private licznikdziesietny As Integer = 0
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim listamediany As New List(Of Double)
         listamediany.Clear()
         srednia = 0
         mediana = 0
-        b0 = 0
-        b1 = 0
         s2 = 0
         SKE = 0
         Kur = 0
@@ -93,8 +88,6 @@ Public Class Form2
         listamediany.Clear()
         srednia = 0
         mediana = 0
-        b0 = 0
-        b1 = 0
         s2 = 0
         Kur = 0
         SKE = 0
@@ -199,11 +192,6 @@ Public Class Form2
     ''' strips. Series 6 gets no points, and series 8 is the single red marker.
     ''' </summary>
     Private Sub tworz_wykres2(ByVal srednia As Double, ByVal odchsta As Double)
-        Dim dane As New List(Of Double)
-        For i As Integer = 0 To DataGridView1.Rows.Count - 1
-            dane.Add(CDbl(DataGridView1.Rows(i).Cells(2).Value))
-        Next
-
         punktyGestosci.Clear()
 
         Chart1.Series.Clear()
